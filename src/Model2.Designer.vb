@@ -2,15 +2,15 @@ Option Strict Off
 Option Explicit On
 
 Imports System
-Imports System.Data.EntityClient
-Imports System.Data.Objects
-Imports System.Data.Objects.DataClasses
+Imports System.Data.Entity.Core.EntityClient
+Imports System.Data.Entity.Core.Objects
+Imports System.Data.Entity.Core.Objects.DataClasses
 Imports System.Runtime.Serialization
 Imports System.ComponentModel
 
 
 Public Class USZipInfoEntities1
-    Inherits System.Data.Objects.ObjectContext
+    Inherits System.Data.Entity.Core.Objects.ObjectContext
 
     Private _USZipCodes As ObjectSet(Of USZipCode)
 
@@ -63,10 +63,10 @@ End Class
 '''No Metadata Documentation available.
 '''</summary>
 <Serializable(),  _
- System.Data.Objects.DataClasses.EdmEntityTypeAttribute(NamespaceName:="USZipInfoModel1", Name:="USZipCode"),  _
+ System.Data.Entity.Core.Objects.DataClasses.EdmEntityTypeAttribute(NamespaceName:="USZipInfoModel1", Name:="USZipCode"),  _
  DataContract(IsReference:=true)>  _
 Public Class USZipCode
-    Inherits System.Data.Objects.DataClasses.EntityObject
+    Inherits System.Data.Entity.Core.Objects.DataClasses.EntityObject
 
     '''<summary>
     '''Create a new USZipCode object.
